@@ -9,7 +9,7 @@ Imports System.Data.OleDb
 Public Class clsDictionary
     Private clsSQL As New clsSQL
     Private msLang As String = "tc"
-    Private miGuard As String = 0
+    Private miGuard As Integer = 0
 
     Sub New(ByVal psLang As String, ByVal piGuard As Integer)
         Me.msLang = psLang
