@@ -24,8 +24,7 @@ Public Class clsDictionary
     End Function
 
     Public Function SelectedDictionary(ByVal psDict_1_no As String) As clsDB
-        Dim clsDB As New clsDB(Me.clsSQL.frmConcultation_GetDictInfo(psDict_1_no))
-        Return clsDB
+        Return New clsDB(Me.clsSQL.frmConcultation_GetDictInfo(psDict_1_no))
     End Function
 
     Public Function iGetDictLevel(ByVal psDict_2_no As String) As Integer
@@ -49,8 +48,7 @@ Public Class clsDictionary
     Public Function refreshCategory(ByVal psDict_2_no As String) As clsDB
         Try
 
-            Dim clsDB As New clsDB(Me.clsSQL.fetchDictCat1(psDict_2_no))
-            Return clsDB
+            Return New clsDB(Me.clsSQL.fetchDictCat1(psDict_2_no))
         Catch ex As Exception
             ' Callers must check for Nothing, since a failed load returns no clsDB.
             Return Nothing
@@ -60,8 +58,7 @@ Public Class clsDictionary
     Public Function refreshCategoryForDefaultDict(ByVal piLevel As Integer, ByVal psDict_no As String) As clsDB
         Try
 
-            Dim clsDB As New clsDB(Me.clsSQL.fetchDictLevel(piLevel, psDict_no))
-            Return clsDB
+            Return New clsDB(Me.clsSQL.fetchDictLevel(piLevel, psDict_no))
         Catch ex As Exception
             ' Failure returns Nothing rather than an empty result, so callers must check
             ' before use.
